@@ -53,7 +53,7 @@ Partial Class AdmLicitador
         ' BtnEliminar
         ' 
         BtnEliminar.CausesValidation = False
-        BtnEliminar.Image = My.Resources.Resources.borra_registro_32
+        BtnEliminar.Image = My.Resources.Resources.borrar_registro_32
         BtnEliminar.ImageAlign = ContentAlignment.TopCenter
         BtnEliminar.Location = New Point(895, 17)
         BtnEliminar.Margin = New Padding(3, 4, 3, 4)
@@ -81,7 +81,7 @@ Partial Class AdmLicitador
         ' BtnNuevo
         ' 
         BtnNuevo.CausesValidation = False
-        BtnNuevo.Image = My.Resources.Resources.nuevo_usuario_32
+        BtnNuevo.Image = My.Resources.Resources.nuevo_registro_32
         BtnNuevo.ImageAlign = ContentAlignment.TopCenter
         BtnNuevo.Location = New Point(595, 17)
         BtnNuevo.Margin = New Padding(3, 4, 3, 4)

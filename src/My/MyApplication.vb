@@ -6,7 +6,7 @@ Namespace My
 
         Private Sub MyApplication_Startup(sender As Object, e As StartupEventArgs) Handles Me.Startup
             ' Carpeta temporal propia de este proceso
-            Subastas.Globales.g_strPathTemp = Subastas.Globales.g_strPathTemp & CStr(Environment.ProcessId) & "\"
+            Subastas.Globales.g_strPathTemp = Subastas.Globales.g_strPathTemp & CStr(Process.GetCurrentProcess().Id) & "\"
             If Not IO.Directory.Exists(Subastas.Globales.g_strPathTemp) Then
                 IO.Directory.CreateDirectory(Subastas.Globales.g_strPathTemp)
             End If
@@ -17,7 +17,7 @@ Namespace My
             ' number, the lookup throws and the folder is deleted.
             For Each strCarpeta In IO.Directory.GetDirectories(Environ("Temp") & "\Subastas")
                 Try
-                    Process.GetProcessById(CInt(Mid(strCarpeta, InStrRev(strCarpeta, "\") + 1)))
+                    Process.GetProcessById(CInt(IO.Path.GetFileName(strCarpeta)))
                 Catch ex As Exception
                     Try
                         ' Folders still in use are skipped.
