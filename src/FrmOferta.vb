@@ -312,10 +312,9 @@ Public Class FrmOferta
 
     Private Sub TlbBorrar_Click(sender As Object, e As EventArgs) Handles TlbBorrar.Click
         If DtgLicitadores.RowCount > 0 AndAlso MsgBox("¿Esta seguro de borra este licitador?", MsgBoxStyle.YesNo Or MsgBoxStyle.DefaultButton2 Or MsgBoxStyle.Question, "Borrar licitador") = MsgBoxResult.Yes Then
-            ' The grid is bound to Tabla, so removing a grid row deletes the DataRow. An unsaved
-            ' new row simply disappears; a loaded row is only marked Deleted. The database row is
-            ' removed only when GuardarLicitadores runs on Grabar.
-            DtgLicitadores.Rows.Remove(DtgLicitadores.CurrentRow)
+            ' Deleting the bound DataRow: an unsaved new row simply disappears; a loaded row is only
+            ' marked Deleted. The database row is removed only when GuardarLicitadores runs on Grabar.
+            DirectCast(DtgLicitadores.CurrentRow.DataBoundItem, DataRowView).Delete()
             TlbBorrar.Enabled = DtgLicitadores.RowCount > 0
             TlbEditar.Enabled = DtgLicitadores.RowCount > 0
         End If

@@ -100,7 +100,8 @@ Public Class FrmViviendas
             End If
 
         End With
-        Me.Close()
+        ' Closed once the double-click is over: the grid still uses its window after raising it.
+        BeginInvoke(New MethodInvoker(AddressOf Close))
 
     End Sub
 

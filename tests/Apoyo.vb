@@ -9,6 +9,7 @@ Friend Module Apoyo
     Private ReadOnly Pendientes As New List(Of KeyValuePair(Of String, Action(Of Form)))
     Private ReadOnly Atendidas As New HashSet(Of Form)
     Private Reloj As Timer
+    Private Fallo As Exception
 
     ''' <summary>Subastas.db beside the runner, made anew from Subastas.sql and keyed by CifrarBase.</summary>
     Friend Sub NuevaBase()
@@ -49,6 +50,10 @@ Friend Module Apoyo
     ''' </summary>
     Friend Sub AlAbrir(tipo As String, accion As Action(Of Form))
         Pendientes.Add(New KeyValuePair(Of String, Action(Of Form))(tipo, accion))
+        Arrancar()
+    End Sub
+
+    Private Sub Arrancar()
         If Reloj Is Nothing Then
             Reloj = New Timer With {.Interval = 50}
             AddHandler Reloj.Tick, AddressOf Atender
@@ -58,23 +63,90 @@ Friend Module Apoyo
 
     Private Sub Atender(sender As Object, e As EventArgs)
         For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
-            If Not f.Visible OrElse Atendidas.Contains(f) Then Continue For
+            ' Only the window in front: the others are disabled while a modal one is open.
+            If Not f.Visible OrElse Not f.Enabled OrElse Atendidas.Contains(f) Then Continue For
             Dim i As Integer = Pendientes.FindIndex(Function(p) p.Key = f.GetType().Name)
             If i < 0 Then Continue For
             Dim accion As Action(Of Form) = Pendientes(i).Value
             Pendientes.RemoveAt(i)
             Atendidas.Add(f)
-            ' Out of the tick, so that the timer goes on in the windows the action opens.
-            f.BeginInvoke(accion, f)
+            ' This timer stays busy until the action ends; a new one answers the windows it opens.
+            DirectCast(sender, Timer).Dispose()
+            Reloj = Nothing
+            Arrancar()
+            Try
+                accion(f)
+            Catch ex As Exception
+                ' The window is closed, so that the test goes on to report the failure.
+                Fallo = If(Fallo, ex)
+                f.Close()
+            End Try
             Return
         Next
     End Sub
 
-    ''' <summary>No answer left waiting from a test that failed.</summary>
+    ''' <summary>No answer left waiting, nor a timer on the thread of a test that ended.</summary>
     Friend Sub Limpiar()
         Pendientes.Clear()
         Atendidas.Clear()
+        ' A timer ticks only on its own thread, and the next test may run on another.
+        Reloj?.Dispose()
+        Reloj = Nothing
     End Sub
+
+    ''' <summary>The program's main window, shown as the program shows it (My.Forms default instance).</summary>
+    Friend Function Principal() As FrmOfertas
+        Dim frm As FrmOfertas = Global.Subastas.My.MyProject.Forms.FrmOfertas
+        frm.Show()
+        Application.DoEvents()
+        Return frm
+    End Function
+
+    ''' <summary>Closes every window a test left open.</summary>
+    Friend Sub CerrarTodo()
+        Limpiar()
+        For Each f As Form In Application.OpenForms.Cast(Of Form).Reverse().ToList()
+            f.Close()
+        Next
+        Application.DoEvents()
+        Dim ex As Exception = Fallo
+        Fallo = Nothing
+        If ex IsNot Nothing Then Throw New Exception("In a window: " & ex.ToString())
+    End Sub
+
+    ''' <summary>Raises a control's event through its protected On… method, as a user's action does.</summary>
+    Friend Sub Disparar(control As Control, metodo As String, args As EventArgs)
+        control.GetType().GetMethod(metodo, BindingFlags.NonPublic Or BindingFlags.Instance, Nothing, {args.GetType()}, Nothing).Invoke(control, {args})
+    End Sub
+
+    ''' <summary>Answers the next open-file dialog with the file at ruta.</summary>
+    Friend Sub ElegirFichero(ruta As String)
+        AlAbrir("DialogForm", Sub(f)
+                                  f.Controls.OfType(Of ComboBox).First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = ruta
+                                  f.Controls.OfType(Of Button).First(Function(b) b.Text = "Open").PerformClick()
+                              End Sub)
+    End Sub
+
+    ''' <summary>Answers the next folder dialog: OK with ruta, or Cancel when ruta is Nothing.</summary>
+    Friend Sub ElegirCarpeta(ruta As String)
+        AlAbrir("DialogForm", Sub(f)
+                                  If ruta IsNot Nothing Then
+                                      Dim dialogo = CType(f.GetType().GetField("owner", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f), FolderBrowserDialog)
+                                      dialogo.SelectedPath = ruta
+                                  End If
+                                  f.DialogResult = If(ruta Is Nothing, DialogResult.Cancel, DialogResult.OK)
+                              End Sub)
+    End Sub
+
+    ''' <summary>A small file with random bytes standing for a PDF.</summary>
+    Friend Function Pdf(nombre As String) As String
+        Dim ruta As String = Path.Combine(Path.GetTempPath(), nombre & ".pdf")
+        Dim bytes(63) As Byte
+        Dim azar As New Random()
+        azar.NextBytes(bytes)
+        File.WriteAllBytes(ruta, bytes)
+        Return ruta
+    End Function
 
     ''' <summary>What a message box said; filled when it is answered.</summary>
     Friend Class Aviso
