@@ -10,6 +10,7 @@ Friend Module Apoyo
     Private ReadOnly Atendidas As New HashSet(Of Form)
     Private Reloj As Timer
     Private Fallo As Exception
+    Private Ultima As DateTime
 
     ''' <summary>Subastas.db beside the runner, made anew from Subastas.sql and keyed by CifrarBase.</summary>
     Friend Sub NuevaBase()
@@ -50,6 +51,7 @@ Friend Module Apoyo
     ''' </summary>
     Friend Sub AlAbrir(tipo As String, accion As Action(Of Form))
         Pendientes.Add(New KeyValuePair(Of String, Action(Of Form))(tipo, accion))
+        Ultima = Now
         Arrancar()
     End Sub
 
@@ -70,6 +72,7 @@ Friend Module Apoyo
             Dim accion As Action(Of Form) = Pendientes(i).Value
             Pendientes.RemoveAt(i)
             Atendidas.Add(f)
+            Ultima = Now
             ' This timer stays busy until the action ends; a new one answers the windows it opens.
             DirectCast(sender, Timer).Dispose()
             Reloj = Nothing
@@ -83,6 +86,13 @@ Friend Module Apoyo
             End Try
             Return
         Next
+        ' A modal window that nothing answers fails the test instead of blocking it.
+        Dim modal As Form = Application.OpenForms.Cast(Of Form).LastOrDefault(Function(x) x.Modal AndAlso x.Visible AndAlso x.Enabled)
+        If modal IsNot Nothing AndAlso (Now - Ultima).TotalSeconds > 15 Then
+            Fallo = If(Fallo, New TimeoutException("Unanswered window: " & modal.GetType().Name & " " & modal.Text))
+            Ultima = Now
+            modal.Close()
+        End If
     End Sub
 
     ''' <summary>No answer left waiting, nor a timer on the thread of a test that ended.</summary>
