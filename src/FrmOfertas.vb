@@ -152,7 +152,7 @@ Public Class FrmOfertas
                     ' The key comes from the hidden ClmCodOferta column of the current row.
                     Comm.Parameters.AddWithValue("@CodOferta", DtgOfertas.CurrentRow.Cells("ClmCodOferta").Value)
                     Comm.ExecuteNonQuery()
-                    DtgOfertas.Rows.Remove(DtgOfertas.CurrentRow)
+                    DirectCast(DtgOfertas.CurrentRow.DataBoundItem, DataRowView).Delete()
                 End Using
                 Conexion.Close()
             End Using

@@ -202,6 +202,7 @@ Public Class OfertaTests
         frm.TlbBorrar.PerformClick()
         Assert.Equal("1", CStr(Sql("select group_concat(CodOferta) from Ofertas")))
         Assert.Equal(1, frm.DtgOfertas.RowCount)
+        Assert.Equal(102, CInt(frm.DtgOfertas.Rows(0).Cells("ClmNumPropiedad").Value))
         frm.BtnSalir.PerformClick()
         Assert.True(frm.IsDisposed)
     End Sub
