@@ -32,6 +32,16 @@ Friend Module Apoyo
         File.Delete(plana)
     End Sub
 
+    ''' <summary>The PDFs of the sample bids: garantía, pago, declaración.</summary>
+    Friend ReadOnly G As Byte() = {1, 1, 1}, P As Byte() = {2, 2}, D As Byte() = {3}
+
+    ''' <summary>Two complete bids, two bidders each: 1 on property 102 (round 3), 2 on 101 (round 1).</summary>
+    Friend Sub Sembrar()
+        Sql("insert into Ofertas (Clave, NumProp, NumSubasta, Importe, Garantia, Pago, Declaracion) values ('c1', 102, 3, 41000, @p0, @p1, @p2)", G, P, D)
+        Sql("insert into Ofertas (Clave, NumProp, NumSubasta, Importe, Garantia, Pago, Declaracion) values ('c2', 101, 1, 100000, @p0, @p1, @p2)", G, P, D)
+        Sql("insert into Licitadores (CodOferta, CodTipo, Dni, Nombre, Porcentaje) values (1, '2', 'P1', 'Uno', 60.5), (1, '1', '12345678Z', 'Dos', 39.5), (2, '2', 'P3', 'Tres', 50), (2, '2', 'P4', 'Cuatro', 50)")
+    End Sub
+
     ''' <summary>Runs SQL on the program's database; parameters are @p0, @p1 …; returns the first value.</summary>
     Friend Function Sql(texto As String, ParamArray valores() As Object) As Object
         Using con As SqliteConnection = ClsOperBBDD.ObtenerConexion()

@@ -7,7 +7,6 @@ Imports Subastas
 Public Class CifrarTests
     Implements IDisposable
 
-    Private ReadOnly G As Byte() = {1, 1, 1}, P As Byte() = {2, 2}, D As Byte() = {3}
     Private ReadOnly Destino As String = Path.Combine(Path.GetTempPath(), "cifradas")
 
     Public Sub New()
@@ -15,9 +14,7 @@ Public Class CifrarTests
         If Directory.Exists(Destino) Then Directory.Delete(Destino, True)
         Directory.CreateDirectory(Destino)
         Directory.CreateDirectory(Globales.g_strPathTemp)
-        Sql("insert into Ofertas (Clave, NumProp, NumSubasta, Importe, Garantia, Pago, Declaracion) values ('c1', 102, 3, 41000, @p0, @p1, @p2)", G, P, D)
-        Sql("insert into Ofertas (Clave, NumProp, NumSubasta, Importe, Garantia, Pago, Declaracion) values ('c2', 101, 1, 100000, @p0, @p1, @p2)", G, P, D)
-        Sql("insert into Licitadores (CodOferta, CodTipo, Dni, Nombre, Porcentaje) values (1, '2', 'P1', 'Uno', 60.5), (1, '1', '12345678Z', 'Dos', 39.5), (2, '2', 'P3', 'Tres', 50), (2, '2', 'P4', 'Cuatro', 50)")
+        Sembrar()
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose

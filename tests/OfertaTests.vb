@@ -6,7 +6,6 @@ Public Class OfertaTests
 
     ''' <summary>The document type FrmLicitador showed when it opened.</summary>
     Private tipoMostrado As Object
-    Private ReadOnly G As Byte() = {1, 1, 1}, P As Byte() = {2, 2}, D As Byte() = {3}
 
     Public Sub New()
         NuevaBase()
@@ -14,13 +13,6 @@ Public Class OfertaTests
 
     Public Sub Dispose() Implements IDisposable.Dispose
         CerrarTodo()
-    End Sub
-
-    ''' <summary>Two bids, two bidders each, all PDFs: 1 on property 102 (round 3), 2 on 101.</summary>
-    Private Sub Sembrar()
-        Sql("insert into Ofertas (Clave, NumProp, NumSubasta, Importe, Garantia, Pago, Declaracion) values ('c1', 102, 3, 41000, @p0, @p1, @p2)", G, P, D)
-        Sql("insert into Ofertas (Clave, NumProp, NumSubasta, Importe, Garantia, Pago, Declaracion) values ('c2', 101, 1, 100000, @p0, @p1, @p2)", G, P, D)
-        Sql("insert into Licitadores (CodOferta, CodTipo, Dni, Nombre, Porcentaje) values (1, '2', 'P1', 'Uno', 60), (1, '1', '12345678Z', 'Dos', 40), (2, '2', 'P3', 'Tres', 50), (2, '2', 'P4', 'Cuatro', 50)")
     End Sub
 
     ''' <summary>TlbNuevo: the property search opens by itself; numProp is double-clicked, then accion runs on the bid form.</summary>
