@@ -27,6 +27,7 @@ Public Class FrmLicitador
         End If
     End Sub
     Private Sub FrmLicitador_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
+        e.Cancel = False
         Me.Dispose()
     End Sub
 

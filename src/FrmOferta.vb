@@ -20,6 +20,7 @@ Public Class FrmOferta
     End Sub
 
     Private Sub FrmOferta_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
+        e.Cancel = False
         Me.Dispose()
     End Sub
 

@@ -96,19 +96,30 @@ Friend Module Apoyo
             End Try
             Return
         Next
-        ' A modal window that nothing answers fails the test instead of blocking it.
+        ' A modal window that nothing answers fails the test instead of blocking it; so does a
+        ' modal loop left running with no window usable (each time, one loop is ended).
+        If (Now - Ultima).TotalSeconds <= 15 Then Return
         Dim modal As Form = Application.OpenForms.Cast(Of Form).LastOrDefault(Function(x) x.Modal AndAlso x.Visible AndAlso x.Enabled)
-        If modal IsNot Nothing AndAlso (Now - Ultima).TotalSeconds > 15 Then
+        If modal IsNot Nothing Then
             Fallo = If(Fallo, New TimeoutException("Unanswered window: " & modal.GetType().Name & " " & modal.Text))
             Ultima = Now
             modal.Close()
+        ElseIf Not Application.OpenForms.Cast(Of Form).Any(Function(x) x.Visible AndAlso x.Enabled) Then
+            Fallo = If(Fallo, New TimeoutException("No window left usable"))
+            Ultima = Now
+            Application.ExitThread()
         End If
+    End Sub
+
+    ''' <summary>No answer left waiting.</summary>
+    Friend Sub Olvidar()
+        Pendientes.Clear()
+        Atendidas.Clear()
     End Sub
 
     ''' <summary>No answer left waiting, nor a timer on the thread of a test that ended.</summary>
     Friend Sub Limpiar()
-        Pendientes.Clear()
-        Atendidas.Clear()
+        Olvidar()
         ' A timer ticks only on its own thread, and the next test may run on another.
         Reloj?.Dispose()
         Reloj = Nothing

@@ -51,11 +51,9 @@ Public Class OfertaTests
                                     l.TxtPorcentaje.Text = porcentaje
                                     Dim aviso As Aviso = Responder()
                                     l.BtnAñadir.PerformClick()
-                                    Limpiar()
+                                    Olvidar()
                                     If Not l.IsDisposed Then
                                         resultado = If(aviso.Titulo, l.ErrorProvider1.GetError(l.TxtDni))
-                                        ' Under Mono, leaving with a field that failed validation keeps the bid form disabled.
-                                        l.TxtDni.Text = ""
                                         l.BtnSalir.PerformClick()
                                     End If
                                 End Sub)
@@ -102,12 +100,12 @@ Public Class OfertaTests
         Assert.Equal(CByte(1), fila.Cells("ClmpdfDeclaracion").Value)
     End Sub
 
-    ''' <summary>Job 3: round and amount required; under the round's minimum refused, equal saved.</summary>
+    ''' <summary>Job 3: round and amount required; under the round's minimum refused, Salir still leaves; equal saved.</summary>
     <Fact>
     Public Sub ImporteSegunLaRonda()
         Dim frm As FrmOfertas = Principal()
         Dim sinRonda As Aviso = Nothing, sinImporte As Aviso = Nothing, grabada As Aviso = Nothing
-        Dim errorBajo As String = Nothing, antes As Object = Nothing
+        Dim errorBajo As String = Nothing
         NuevaOferta(frm, 101, Sub(o)
                                   o.TxtImporte.Text = "95000"
                                   sinRonda = Responder()
@@ -119,7 +117,12 @@ Public Class OfertaTests
                                   o.TxtImporte.Text = "89999,99"
                                   o.BtnGrabar.PerformClick()
                                   errorBajo = o.ErrorProvider1.GetError(o.TxtImporte)
-                                  antes = Sql("select count(*) from Ofertas")
+                                  o.BtnSalir.PerformClick()
+                              End Sub)
+        Assert.Equal(0L, Sql("select count(*) from Ofertas"))
+        Assert.True(frm.Enabled)
+        NuevaOferta(frm, 101, Sub(o)
+                                  o.CmbNumSubasta.SelectedItem = "2"
                                   o.TxtImporte.Text = "90000"
                                   grabada = Responder()
                                   o.BtnGrabar.PerformClick()
@@ -128,7 +131,6 @@ Public Class OfertaTests
         Assert.StartsWith("Es obligatorio", sinRonda.Texto)
         Assert.StartsWith("Es obligatorio", sinImporte.Texto)
         Assert.Equal("Importe inferior a 90.000,00", errorBajo)
-        Assert.Equal(0L, antes)
         Assert.Equal("Oferta grabada correctamente", grabada.Texto)
         Assert.Equal(1L, Sql("select count(*) from Ofertas where NumSubasta = 2 and Importe = 90000"))
     End Sub
@@ -143,6 +145,8 @@ Public Class OfertaTests
                                   r.Add(Licitador(o, "2", "P1", "Uno", "0"))
                                   r.Add(Licitador(o, "2", "P1", "Uno", "100,5"))
                                   r.Add(Licitador(o, "1", "12345678A", "Uno", "100"))
+                                  ' Salir came right after the refused NIF: the bid form is usable again.
+                                  Assert.True(o.Enabled)
                                   r.Add(Licitador(o, "2", "12345678A", "Uno", "100"))
                                   filas = o.Tabla.Rows.Count
                                   o.BtnSalir.PerformClick()
