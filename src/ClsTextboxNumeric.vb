@@ -46,8 +46,8 @@ Public Class ClsTextboxNumeric
                     e.KeyChar = ","c
                 End If
 
-                ' Permitir números, coma y borrar con backspace
-                If Not Char.IsDigit(e.KeyChar) AndAlso e.KeyChar <> ChrW(Keys.Back) AndAlso e.KeyChar <> ","c Then
+                ' Permitir números, coma y teclas de control (borrar, copiar, pegar...)
+                If Not Char.IsDigit(e.KeyChar) AndAlso Not Char.IsControl(e.KeyChar) AndAlso e.KeyChar <> ","c Then
                     e.Handled = True
                 End If
 
@@ -65,8 +65,8 @@ Public Class ClsTextboxNumeric
                     e.KeyChar = ","c
                 End If
 
-                ' Permitir números, coma, borrar con backspace, y el signo menos solo al inicio
-                If Not Char.IsDigit(e.KeyChar) AndAlso e.KeyChar <> ChrW(Keys.Back) AndAlso e.KeyChar <> ","c AndAlso e.KeyChar <> "-"c Then
+                ' Permitir números, coma, teclas de control, y el signo menos solo al inicio
+                If Not Char.IsDigit(e.KeyChar) AndAlso Not Char.IsControl(e.KeyChar) AndAlso e.KeyChar <> ","c AndAlso e.KeyChar <> "-"c Then
                     e.Handled = True
                 End If
 
@@ -143,7 +143,7 @@ Public Class ClsTextboxNumeric
         End If
 
         ' Asegurarse que el signo negativo solo esté al inicio
-        If filtered.Contains("-") AndAlso filtered.IndexOf("-") > 0 Then
+        If filtered.Contains("-") AndAlso filtered.LastIndexOf("-") > 0 Then
             filtered = "-" & filtered.Replace("-", "")
         End If
 

@@ -169,12 +169,12 @@ Public Class FrmOferta
                             query = "SELECT last_insert_rowid()"
                             comando.CommandText = query
                             p_lngCodOferta = comando.ExecuteScalar()
+                            ' The row exists now, so the form switches to edit mode even if the
+                            ' bidders fail to save. With BtnBuscar hidden, the next Grabar runs the
+                            ' update for p_lngCodOferta instead of a new insert.
+                            BtnBuscar.Visible = False
                         End If
                         If GuardarLicitadores() Then
-                            ' Only after the bidders are saved does the form switch to edit mode.
-                            ' With BtnBuscar hidden, the next Grabar runs the update for
-                            ' p_lngCodOferta instead of a new insert.
-                            BtnBuscar.Visible = False
                             ' Reloads the bidders so rows inserted just now carry the NumLicitador
                             ' the database assigned.
                             CargarLicitadores()
@@ -237,7 +237,7 @@ Public Class FrmOferta
     ''' the N2 text shown in the box, parsed back by CDbl with the same current culture.
     ''' </summary>
     Private Sub TxtImporte_Validating(sender As Object, e As CancelEventArgs) Handles TxtImporte.Validating
-        If CmbNumSubasta.Text <> "" AndAlso TxtImporte.Text <> "" Then
+        If CmbNumSubasta.Text <> "" AndAlso IsNumeric(TxtImporte.Text) Then
             Select Case CmbNumSubasta.Text
                 Case "1"
                     If CDbl(TxtImporte.Text) < CDbl(TxtSubasta1.Text) Then
@@ -407,12 +407,15 @@ Public Class FrmOferta
 
             Using con As SqliteConnection = ClsOperBBDD.ObtenerConexion()
                 con.Open()
+                ' One transaction: a failed statement leaves none of the others written (closing the
+                ' connection rolls it back), so the next Grabar writes each change once.
+                Dim Transaccion As SqliteTransaction = con.BeginTransaction()
 
                 ' Borrar las filas eliminadas
                 If deleted IsNot Nothing Then
                     For Each row As DataRow In deleted.Rows
                         Using cmd As New SqliteCommand("DELETE FROM Licitadores
-                                WHERE NumLicitador = @NumLicitador", con)
+                                WHERE NumLicitador = @NumLicitador", con, Transaccion)
                             ' A deleted DataRow throws if its current values are read, so the key
                             ' is taken from the Original version.
                             cmd.Parameters.AddWithValue("@NumLicitador", row("NumLicitador", DataRowVersion.Original))
@@ -427,7 +430,7 @@ Public Class FrmOferta
                         Using cmd As New SqliteCommand("
                     UPDATE Licitadores
                     SET codtipo=@codtipo, dni = @dni, nombre = @nombre, porcentaje=@porcentaje
-                    WHERE NumLicitador = @NumLicitador", con)
+                    WHERE NumLicitador = @NumLicitador", con, Transaccion)
                             cmd.Parameters.AddWithValue("@codtipo", row("codtipo"))
                             cmd.Parameters.AddWithValue("@dni", row("dni"))
                             cmd.Parameters.AddWithValue("@nombre", row("nombre"))
@@ -442,7 +445,7 @@ Public Class FrmOferta
                 If created IsNot Nothing Then
                     For Each row As DataRow In created.Rows
                         Using cmd As New SqliteCommand("INSERT INTO Licitadores (codoferta, codtipo, dni, nombre, porcentaje)
-                            VALUES (@codoferta, @codtipo, @dni, @nombre, @porcentaje)", con)
+                            VALUES (@codoferta, @codtipo, @dni, @nombre, @porcentaje)", con, Transaccion)
                             ' New bidders always get p_lngCodOferta, not any CodOferta held in the
                             ' row, so rows added before the first save end up on the new offer.
                             cmd.Parameters.AddWithValue("@codoferta", p_lngCodOferta)
@@ -454,6 +457,7 @@ Public Class FrmOferta
                         End Using
                     Next
                 End If
+                Transaccion.Commit()
 
             End Using
 

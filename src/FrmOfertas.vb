@@ -82,7 +82,7 @@ Public Class FrmOfertas
             Tabla.Columns.Add("NumSubasta", GetType(System.Int32))
             Tabla.Columns.Add("Importe", GetType(System.Decimal))
             Tabla.Columns.Add("Licitadores", GetType(System.Int32))
-            Tabla.Columns.Add("Porcen", GetType(System.Int32))
+            Tabla.Columns.Add("Porcen", GetType(System.Decimal))
             ' These are 0/1 flags from the CASE expressions, not the PDFs. Painting, opening and
             ' validation all read them to avoid loading blobs.
             Tabla.Columns.Add("pdfgar", GetType(System.Byte))
@@ -273,6 +273,8 @@ Public Class FrmOfertas
 
         ' Dibujar la imagen
         paramE.Graphics.DrawImage(imagen, New Rectangle(x, y, width, height))
+        ' Each read of the resource makes a new bitmap, so this one is released here.
+        imagen.Dispose()
         ' Handled stops the grid from painting the cell again over the icon.
         paramE.Handled = True
     End Sub
@@ -547,9 +549,9 @@ Public Class FrmOfertas
 
         For Each fila As DataGridViewRow In DtgOfertas.Rows
             If fila.IsNewRow Then Continue For
-            ' Each offer needs at least one licitador, percentages summing to exactly 100 as an
-            ' integer, and all three PDFs.
-            If Convert.ToInt32(fila.Cells("ClmLicitadores").Value) = 0 OrElse Convert.ToInt32(fila.Cells("ClmPorcen").Value) <> 100 OrElse
+            ' Each offer needs at least one licitador, percentages summing to exactly 100 (held as
+            ' Decimal, so three of 33,33 fail), and all three PDFs.
+            If Convert.ToInt32(fila.Cells("ClmLicitadores").Value) = 0 OrElse Convert.ToDecimal(fila.Cells("ClmPorcen").Value) <> 100 OrElse
                Convert.ToInt32(fila.Cells("ClmPdfGarantia").Value) = 0 OrElse Convert.ToInt32(fila.Cells("ClmPdfPago").Value) = 0 OrElse
                Convert.ToInt32(fila.Cells("ClmpdfDeclaracion").Value) = 0 Then
                 Return False

@@ -67,7 +67,7 @@ Public Class OfertaTests
         Dim frm As FrmOfertas = Principal()
         Dim pdfs As String() = {Pdf("g"), Pdf("p"), Pdf("d")}
         Dim orden As New List(Of String), rondas As New List(Of String)
-        Dim garantia As String = Nothing, aviso As Aviso = Nothing
+        Dim garantia As String = Nothing, aviso As Aviso = Nothing, fallo As Aviso = Nothing
         NuevaOferta(frm, 102, Sub(o)
                                   rondas.AddRange(o.CmbNumSubasta.Items.Cast(Of String))
                                   garantia = o.TxtGarantia.Text
@@ -81,6 +81,11 @@ Public Class OfertaTests
                                   o.BtnExplorarDeclaracion.PerformClick()
                                   o.CmbNumSubasta.SelectedItem = "3"
                                   o.TxtImporte.Text = "40000"
+                                  ' The second bidder fails once; the next Grabar updates the bid already inserted.
+                                  Sql("create trigger Falla before insert on Licitadores when new.Nombre = 'Dos' begin select raise(abort, 'x'); end")
+                                  fallo = Responder()
+                                  o.BtnGrabar.PerformClick()
+                                  Sql("drop trigger Falla")
                                   aviso = Responder()
                                   o.BtnGrabar.PerformClick()
                                   o.BtnSalir.PerformClick()
@@ -88,6 +93,7 @@ Public Class OfertaTests
         Assert.Equal({"101", "102", "103"}, orden)
         Assert.Equal({"1", "3"}, rondas)
         Assert.Equal("2.500,50", garantia)
+        Assert.Equal("Grabar licitadores", fallo.Titulo)
         Assert.Equal("Oferta grabada correctamente", aviso.Texto)
         Assert.Equal(1L, Sql("select count(*) from Ofertas where NumProp = 102 and NumSubasta = 3 and Importe = 40000 and length(Clave) = 32"))
         Assert.Equal(File.ReadAllBytes(pdfs(0)), Sql("select Garantia from Ofertas"))
@@ -96,16 +102,16 @@ Public Class OfertaTests
         Assert.Equal("P1,Dos", Sql("select group_concat(case when CodTipo = '2' then Dni else Nombre end) from Licitadores where CodOferta = 1"))
         Dim fila As DataGridViewRow = frm.DtgOfertas.Rows(0)
         Assert.Equal(2, fila.Cells("clmLicitadores").Value)
-        Assert.Equal(100, fila.Cells("ClmPorcen").Value)
+        Assert.Equal(100D, fila.Cells("ClmPorcen").Value)
         Assert.Equal(CByte(1), fila.Cells("ClmpdfDeclaracion").Value)
     End Sub
 
-    ''' <summary>Job 3: round and amount required; under the round's minimum refused, Salir still leaves; equal saved.</summary>
+    ''' <summary>Job 3: round and amount required; under the round's minimum or not a number refused, Salir still leaves; equal saved.</summary>
     <Fact>
     Public Sub ImporteSegunLaRonda()
         Dim frm As FrmOfertas = Principal()
         Dim sinRonda As Aviso = Nothing, sinImporte As Aviso = Nothing, grabada As Aviso = Nothing
-        Dim errorBajo As String = Nothing
+        Dim errorBajo As String = Nothing, coma As String = Nothing
         NuevaOferta(frm, 101, Sub(o)
                                   o.TxtImporte.Text = "95000"
                                   sinRonda = Responder()
@@ -117,6 +123,11 @@ Public Class OfertaTests
                                   o.TxtImporte.Text = "89999,99"
                                   o.BtnGrabar.PerformClick()
                                   errorBajo = o.ErrorProvider1.GetError(o.TxtImporte)
+                                  ' "5," with the 5 deleted, then the box is left.
+                                  o.TxtImporte.Select()
+                                  o.TxtImporte.Text = ","
+                                  o.BtnGrabar.Select()
+                                  coma = o.TxtImporte.BackColor.Name
                                   o.BtnSalir.PerformClick()
                               End Sub)
         Assert.Equal(0L, Sql("select count(*) from Ofertas"))
@@ -131,6 +142,7 @@ Public Class OfertaTests
         Assert.StartsWith("Es obligatorio", sinRonda.Texto)
         Assert.StartsWith("Es obligatorio", sinImporte.Texto)
         Assert.Equal("Importe inferior a 90.000,00", errorBajo)
+        Assert.Equal("LightCoral", coma)
         Assert.Equal("Oferta grabada correctamente", grabada.Texto)
         Assert.Equal(1L, Sql("select count(*) from Ofertas where NumSubasta = 2 and Importe = 90000"))
     End Sub
