@@ -11,13 +11,13 @@ Public Class ClsValidaCifNifNie
     Public Function FuncValidarNIFCIFNIE(identificador As String) As String
         ' DECLARACION DE VARIABLES
         Dim resultadoValidaDocumento As String
-        Dim primerDigitoTIE As Integer
+        Dim resto As Integer
         Dim numeroIdentificacion As Integer
         Dim letrasIdentificacion As String = "TRWAGMYFPDXBNJZSQVHLCKE"
-        Dim cifTipo1 As Integer
-        Dim cifTipo2 As Integer
+        Dim sumaPares As Integer
+        Dim sumaImpares As Integer
         Dim cifNumero As Integer
-        Dim letraFianlCalculada As String
+        Dim letraFinalCalculada As String
         Dim primerCaracterDni As String = Left(identificador, 1)
 
         ' NIF letter is the number mod 23 in the table; e.g. 12345678 mod 23 = 14 gives Z.
@@ -26,11 +26,11 @@ Public Class ClsValidaCifNifNie
             ' Sacar numeros
             numeroIdentificacion = Convert.ToInt32(identificador.Substring(0, 8))
             ' Obtener el resto de la división entre 23
-            primerDigitoTIE = numeroIdentificacion Mod 23
+            resto = numeroIdentificacion Mod 23
             ' Coger letra calculada
-            letraFianlCalculada = letrasIdentificacion.Substring(primerDigitoTIE, 1)
+            letraFinalCalculada = letrasIdentificacion.Substring(resto, 1)
             ' Comprobar que letra final calculada se corresponde con ultimo digito identificador
-            If identificador.Substring(8, 1) = letraFianlCalculada Then
+            If identificador.Substring(8, 1) = letraFinalCalculada Then
                 resultadoValidaDocumento = ""
             Else
 
@@ -49,9 +49,9 @@ Public Class ClsValidaCifNifNie
                     numeroIdentificacion = Convert.ToInt32("2" & identificador.Substring(1, 7))
             End Select
 
-            primerDigitoTIE = numeroIdentificacion Mod 23
-            letraFianlCalculada = letrasIdentificacion.Substring(primerDigitoTIE, 1)
-            If identificador.Substring(8, 1) = letraFianlCalculada Then
+            resto = numeroIdentificacion Mod 23
+            letraFinalCalculada = letrasIdentificacion.Substring(resto, 1)
+            If identificador.Substring(8, 1) = letraFinalCalculada Then
                 resultadoValidaDocumento = ""
             Else
                 ' Si la letra calculada no es igual al último dígito, el documento es inválido
@@ -62,31 +62,31 @@ Public Class ClsValidaCifNifNie
 
             'ALGORTIMO
             '1) Sumar digitos en posiciones pares
-            cifTipo1 = CInt(Val(identificador.Substring(2, 1)) +
+            sumaPares = CInt(Val(identificador.Substring(2, 1)) +
                             Val(identificador.Substring(4, 1)) +
                             Val(identificador.Substring(6, 1)))
 
             '2) Multiplicar digitos en posiciones impares por 2 y sumarlos
-            cifTipo2 = SumarDigitos(CInt(Val(identificador.Substring(1, 1)) * 2)) +
+            sumaImpares = SumarDigitos(CInt(Val(identificador.Substring(1, 1)) * 2)) +
            SumarDigitos(CInt(Val(identificador.Substring(3, 1)) * 2)) +
            SumarDigitos(CInt(Val(identificador.Substring(5, 1)) * 2)) +
            SumarDigitos(CInt(Val(identificador.Substring(7, 1)) * 2))
 
             '3) Sumar los resultados parciales
-            cifNumero = cifTipo1 + cifTipo2
+            cifNumero = sumaPares + sumaImpares
 
             '4) RESTO
-            primerDigitoTIE = cifNumero Mod 10
+            resto = cifNumero Mod 10
 
             '5) Si el resto es 0, ese es el último dígito de control, en caso contrario se resta a 10
-            If (primerDigitoTIE = 0) Then
+            If (resto = 0) Then
                 ' A remainder of 0 keeps the control at 0, so it stays within 0 to 9 and can index
                 ' the ten-letter table.
                 numeroIdentificacion = 0
             Else
                 ' E.g. A5881850: even-position digits 8+1+5 = 14; odd ones doubled and
                 ' digit-summed 1+7+7+0 = 15; 29 mod 10 = 9, so control is 1.
-                numeroIdentificacion = 10 - primerDigitoTIE
+                numeroIdentificacion = 10 - resto
             End If
 
             '6) Evaluación
@@ -107,19 +107,19 @@ Public Class ClsValidaCifNifNie
                 End If
             ElseIf InStr("KPQS", primerCaracterDni) > 0 Then
                 ' GRUPO 2: KPQS                  
-                letraFianlCalculada = "JABCDEFGHI".Substring(numeroIdentificacion, 1)
+                letraFinalCalculada = "JABCDEFGHI".Substring(numeroIdentificacion, 1)
                 ' The table maps control 0 to J, 1 to A and so on up to 9 to I.
-                If identificador.Substring(8, 1) = letraFianlCalculada Then
+                If identificador.Substring(8, 1) = letraFinalCalculada Then
                     resultadoValidaDocumento = ""
                 Else
                     resultadoValidaDocumento = "CIF inválido"
                 End If
             Else
                 ' COMPROBACION CUALQUIER
-                letraFianlCalculada = "JABCDEFGHI".Substring(numeroIdentificacion, 1)
+                letraFinalCalculada = "JABCDEFGHI".Substring(numeroIdentificacion, 1)
                 'si está correcto el formato generico
                 If (identificador.Substring(8, 1) = numeroIdentificacion.ToString()) OrElse
-                    (identificador.Substring(8, 1) = letraFianlCalculada) Then
+                    (identificador.Substring(8, 1) = letraFinalCalculada) Then
                     ' Other first letters accept either the digit or its letter form.
                     resultadoValidaDocumento = ""
                 Else
