@@ -16,8 +16,7 @@ Public Class ClsProtegerBase
         ' The three parts joined form a Base64 string; its decoded bytes are read as UTF-8 to give
         ' the key text.
         Dim derivedKey As Byte() = Convert.FromBase64String(strClave)
-        Dim noReconstrCradaClave As String = Text.Encoding.UTF8.GetString(derivedKey)
-        Return noReconstrCradaClave
+        Return Text.Encoding.UTF8.GetString(derivedKey)
     End Function
     ''' <summary>
     ''' Only Base64-encodes the UTF-8 bytes of the text, the reverse of the decoding in

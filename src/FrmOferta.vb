@@ -40,12 +40,11 @@ Public Class FrmOferta
                     ' Inner join: an offer whose property has no anexo row returns nothing and the
                     ' form stays blank.
                     Dim query As String = "select ofertas.CodOferta, ofertas.NumProp,anexo.Provincia,anexo.municipio,anexo.Titulo,anexo.Garantia,ofertas.NumSubasta,ofertas.Importe,ofertas.Garantia as pdfgar,ofertas.Pago AS pdfpago, ofertas.declaracion as pdfDeclaracion, anexo.subasta1, anexo.subasta2, anexo.subasta3, anexo.subasta4 from ofertas inner join anexo on ofertas.NumProp=anexo.NumProp where ofertas.CodOferta=@CodOferta"
-                    Dim cmd As New SqliteCommand With {
+                    Using comando As New SqliteCommand With {
                        .CommandType = CommandType.Text,
                        .CommandText = query,
                        .Connection = con
                     }
-                    Using comando As SqliteCommand = cmd
                         comando.Parameters.AddWithValue("CodOferta", p_lngCodOferta)
                         Using reader As SqliteDataReader = comando.ExecuteReader
                             If reader.HasRows Then
@@ -140,12 +139,11 @@ Public Class FrmOferta
                         "where codoferta=@codoferta"
                 End If
                 Using con As SqliteConnection = ClsOperBBDD.ObtenerConexion
-                    Dim cmd As New SqliteCommand With {
+                    Using comando As New SqliteCommand With {
                     .CommandType = CommandType.Text,
                     .CommandText = query,
                     .Connection = con
                 }
-                    Using comando As SqliteCommand = cmd
                         ' @Clave is used only by the insert and @codoferta only by the update.
                         ' Both are added so one parameter list serves either query.
                         comando.Parameters.AddWithValue("@Clave", Guid.NewGuid().ToString("N"))
@@ -342,12 +340,11 @@ Public Class FrmOferta
     Private Sub CargarCombo()
         Using con As SqliteConnection = ClsOperBBDD.ObtenerConexion
             Dim query As String = "SELECT * FROM TTipoDocumento"
-            Dim cmd As New SqliteCommand With {
+            Using comando As New SqliteCommand With {
                .CommandType = CommandType.Text,
                .CommandText = query,
                .Connection = con
             }
-            Using comando As SqliteCommand = cmd
                 Dim Tabla As New DataTable
                 Using reader As SqliteDataReader = comando.ExecuteReader()
                     Tabla.Load(reader)
@@ -363,7 +360,6 @@ Public Class FrmOferta
     Private Sub DtgLicitadores_CellDoubleClick(sender As Object, e As DataGridViewCellEventArgs) Handles DtgLicitadores.CellDoubleClick
         ' RowIndex is -1 on the header row, so header double-clicks are ignored.
         If e.RowIndex >= 0 AndAlso DtgLicitadores.Rows.Count <> 0 Then
-            Dim objfilaActual As DataGridViewRow = DtgLicitadores.Rows(e.RowIndex)
             TlbEditar.PerformClick()
         End If
     End Sub
@@ -376,12 +372,11 @@ Public Class FrmOferta
         Tabla = New DataTable
         Using con As SqliteConnection = ClsOperBBDD.ObtenerConexion
             Dim query As String = "select * from licitadores where CodOferta=@CodOferta"
-            Dim cmd As New SqliteCommand With {
+            Using comando As New SqliteCommand With {
                .CommandType = CommandType.Text,
                .CommandText = query,
                .Connection = con
             }
-            Using comando As SqliteCommand = cmd
                 comando.Parameters.AddWithValue("@CodOferta", p_lngCodOferta)
                 Using reader As SqliteDataReader = comando.ExecuteReader()
                     Tabla.Load(reader)

@@ -519,15 +519,13 @@ Public Class FrmOfertas
         ' Comprimo los ficheros
         IO.Compression.ZipFile.CreateFromDirectory(paramRuta1, FicheroZIP1, IO.Compression.CompressionLevel.Optimal, False)
         IO.Compression.ZipFile.CreateFromDirectory(paramRuta2, FicheroZIP2, IO.Compression.CompressionLevel.Optimal, False)
-        Dim LecturaClavePublica As String
-        LecturaClavePublica = My.Resources.ClavePublica
         ' Both folders are removed right after zipping, so the next offer starts with empty F1 and
         ' F2 folders. Without this, the next zip would also contain the previous offer's XML and
         ' PDFs.
         Directory.Delete(paramRuta1, True)
         Directory.Delete(paramRuta2, True)
         ' Leer la clave pública
-        Dim publicKey As PgpPublicKey = ReadPublicKey(LecturaClavePublica)
+        Dim publicKey As PgpPublicKey = ReadPublicKey(My.Resources.ClavePublica)
         'Cifro y guardo los ficheros
         EncryptFile(FicheroZIP1, FicheroPGP1, publicKey)
         ' F1 is encrypted and wrapped before F2. Each .cif file is written into the per-offer
@@ -694,7 +692,6 @@ Public Class FrmOfertas
     Private Sub DtgOfertas_CellDoubleClick(sender As Object, e As DataGridViewCellEventArgs) Handles DtgOfertas.CellDoubleClick
         ' Asegúrate de que se hizo doble clic en una fila (y no en los encabezados)
         If e.RowIndex >= 0 AndAlso DtgOfertas.Rows.Count <> 0 Then
-            Dim filaSeleccionada As DataGridViewRow = DtgOfertas.Rows(e.RowIndex)
             ' A double-click reuses the edit button's handler.
             TlbEditar.PerformClick()
         End If
