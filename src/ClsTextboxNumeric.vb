@@ -15,7 +15,7 @@ Public Class ClsTextboxNumeric
         NumerosEnteros
         NumerosDecimales
         NumerosDeciNeg
-        Email ' Nueva opción añadida
+        Email
     End Enum
 
     Private _validationType As ValidationMode = ValidationMode.Normal

@@ -673,7 +673,7 @@ Public Class FrmOfertas
     ''' <summary>
     ''' Same as EncryptFile but without armor, so the output file is binary OpenPGP.
     ''' </summary>
-    Private Sub EncryptFile2(inputFilePath As String, outputFilePath As String, pubKey As PgpPublicKey)
+    Private Sub EncryptFileBinary(inputFilePath As String, outputFilePath As String, pubKey As PgpPublicKey)
         Using output As Stream = File.Create(outputFilePath)
             Dim encryptedDataGenerator As New PgpEncryptedDataGenerator(SymmetricKeyAlgorithmTag.Cast5, True, New Org.BouncyCastle.Security.SecureRandom())
             encryptedDataGenerator.AddMethod(pubKey)

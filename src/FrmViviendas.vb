@@ -61,39 +61,39 @@ Public Class FrmViviendas
             .TxtProvincia.Text = Me.DtgViviendas.CurrentRow.Cells("ClmProvincia").Value.ToString()
             .TxtMunicipio.Text = Me.DtgViviendas.CurrentRow.Cells("ClmMunicipio").Value.ToString()
             .TxtTitulo.Text = Me.DtgViviendas.CurrentRow.Cells("ClmTitulo").Value.ToString()
-            Dim sRetorno As Object
-            sRetorno = Me.DtgViviendas.CurrentRow.Cells("ClmGarantia").Value
+            Dim valorCelda As Object
+            valorCelda = Me.DtgViviendas.CurrentRow.Cells("ClmGarantia").Value
             ' A NULL amount arrives as DBNull. It leaves the text box empty instead of reaching
             ' Convert.ToDecimal.
-            If sRetorno IsNot Nothing AndAlso Not IsDBNull(sRetorno) Then
-                .TxtGarantia.Text = Convert.ToDecimal(sRetorno).ToString("N2")
+            If valorCelda IsNot Nothing AndAlso Not IsDBNull(valorCelda) Then
+                .TxtGarantia.Text = Convert.ToDecimal(valorCelda).ToString("N2")
             Else
                 .TxtGarantia.Text = ""
             End If
-            sRetorno = Me.DtgViviendas.CurrentRow.Cells("ClmSubasta1").Value
-            If sRetorno IsNot Nothing AndAlso Not IsDBNull(sRetorno) Then
-                .TxtSubasta1.Text = Convert.ToDecimal(sRetorno).ToString("N2")
+            valorCelda = Me.DtgViviendas.CurrentRow.Cells("ClmSubasta1").Value
+            If valorCelda IsNot Nothing AndAlso Not IsDBNull(valorCelda) Then
+                .TxtSubasta1.Text = Convert.ToDecimal(valorCelda).ToString("N2")
                 .CmbNumSubasta.Items.Add("1")
             Else
                 .TxtSubasta1.Text = ""
             End If
-            sRetorno = Me.DtgViviendas.CurrentRow.Cells("ClmSubasta2").Value
-            If sRetorno IsNot Nothing AndAlso Not IsDBNull(sRetorno) Then
-                .TxtSubasta2.Text = Convert.ToDecimal(sRetorno).ToString("N2")
+            valorCelda = Me.DtgViviendas.CurrentRow.Cells("ClmSubasta2").Value
+            If valorCelda IsNot Nothing AndAlso Not IsDBNull(valorCelda) Then
+                .TxtSubasta2.Text = Convert.ToDecimal(valorCelda).ToString("N2")
                 .CmbNumSubasta.Items.Add("2")
             Else
                 .TxtSubasta2.Text = ""
             End If
-            sRetorno = Me.DtgViviendas.CurrentRow.Cells("ClmSubasta3").Value
-            If sRetorno IsNot Nothing AndAlso Not IsDBNull(sRetorno) Then
-                .TxtSubasta3.Text = Convert.ToDecimal(sRetorno).ToString("N2")
+            valorCelda = Me.DtgViviendas.CurrentRow.Cells("ClmSubasta3").Value
+            If valorCelda IsNot Nothing AndAlso Not IsDBNull(valorCelda) Then
+                .TxtSubasta3.Text = Convert.ToDecimal(valorCelda).ToString("N2")
                 .CmbNumSubasta.Items.Add("3")
             Else
                 .TxtSubasta3.Text = ""
             End If
-            sRetorno = Me.DtgViviendas.CurrentRow.Cells("ClmSubasta4").Value
-            If sRetorno IsNot Nothing AndAlso Not IsDBNull(sRetorno) Then
-                .TxtSubasta4.Text = Convert.ToDecimal(sRetorno).ToString("N2")
+            valorCelda = Me.DtgViviendas.CurrentRow.Cells("ClmSubasta4").Value
+            If valorCelda IsNot Nothing AndAlso Not IsDBNull(valorCelda) Then
+                .TxtSubasta4.Text = Convert.ToDecimal(valorCelda).ToString("N2")
                 .CmbNumSubasta.Items.Add("4")
             Else
                 .TxtSubasta4.Text = ""
