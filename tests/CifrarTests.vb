@@ -3,7 +3,7 @@ Imports System.Text
 Imports Org.BouncyCastle.Bcpg.OpenPgp
 Imports Subastas
 
-''' <summary>Job 10, "Cifrar Ofertas", and job 11, the help on F1.</summary>
+''' <summary>"Cifrar Ofertas", and the help on F1.</summary>
 Public Class CifrarTests
     Implements IDisposable
 
@@ -58,7 +58,7 @@ Public Class CifrarTests
         End Using
     End Function
 
-    ''' <summary>Job 10: every bid written as F1 and F2 .cif files that decrypt to the bid's data.</summary>
+    ''' <summary>Every bid written as F1 and F2 .cif files that decrypt to the bid's data.</summary>
     <Fact>
     Public Sub CifraCadaOfertaEnSuCarpeta()
         Dim aviso As Aviso = Cifrar("Ana Pérez", Destino)
@@ -85,7 +85,7 @@ Public Class CifrarTests
         Assert.Equal("1|12345678Z|Ana Pérez", Sql("select Codtipo || '|' || Dni || '|' || Nombre from Representante"))
     End Sub
 
-    ''' <summary>Job 10's refusals: no representative, incomplete bids, the folder dialog cancelled.</summary>
+    ''' <summary>The refusals of "Cifrar Ofertas": no representative, incomplete bids, the folder dialog cancelled.</summary>
     <Fact>
     Public Sub SinDatosOIncompletasNoCifra()
         Assert.Equal("Faltan datos", Cifrar("", Destino).Titulo)
@@ -104,7 +104,7 @@ Public Class CifrarTests
         Assert.Empty(Directory.GetFileSystemEntries(Destino))
     End Sub
 
-    ''' <summary>Job 11: F1 looks for the manual beside the program.</summary>
+    ''' <summary>F1 looks for the manual beside the program.</summary>
     <Fact>
     Public Sub AyudaConF1()
         Dim manual As String = Path.Combine(Application.StartupPath, "MANUAL DE USUARIO.pdf")

@@ -11,7 +11,7 @@ Public Class InicioTests
         Limpiar()
     End Sub
 
-    ''' <summary>Job 1: the program started as My.MyApplication starts it.</summary>
+    ''' <summary>The program started as My.MyApplication starts it.</summary>
     <Fact>
     Public Sub ArrancaConSubastaTiposRepresentanteYOfertas()
         Sql("insert into Representante values ('2', 'P123', 'Ana Pérez')")

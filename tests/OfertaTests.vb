@@ -1,6 +1,6 @@
 Imports Subastas
 
-''' <summary>Jobs 2 to 9 and 12: the bid screens, joined as the program joins them.</summary>
+''' <summary>The bid screens, joined as the program joins them.</summary>
 Public Class OfertaTests
     Implements IDisposable
 
@@ -61,7 +61,7 @@ Public Class OfertaTests
         Return resultado
     End Function
 
-    ''' <summary>Jobs 2, 4, 6: a new bid with two bidders and three PDFs is saved and shown.</summary>
+    ''' <summary>A new bid with two bidders and three PDFs is saved and shown.</summary>
     <Fact>
     Public Sub NuevaOfertaSeGrabaYSeMuestra()
         Dim frm As FrmOfertas = Principal()
@@ -106,7 +106,7 @@ Public Class OfertaTests
         Assert.Equal(CByte(1), fila.Cells("ClmpdfDeclaracion").Value)
     End Sub
 
-    ''' <summary>Job 3: round and amount required; under the round's minimum or not a number refused, Salir still leaves; equal saved.</summary>
+    ''' <summary>Round and amount required; under the round's minimum or not a number refused, Salir still leaves; equal saved.</summary>
     <Fact>
     Public Sub ImporteSegunLaRonda()
         Dim frm As FrmOfertas = Principal()
@@ -147,7 +147,7 @@ Public Class OfertaTests
         Assert.Equal(1L, Sql("select count(*) from Ofertas where NumSubasta = 2 and Importe = 90000"))
     End Sub
 
-    ''' <summary>Job 6: the bidder's rules on FrmLicitador.</summary>
+    ''' <summary>The bidder's rules on FrmLicitador.</summary>
     <Fact>
     Public Sub ReglasDelLicitador()
         Dim frm As FrmOfertas = Principal()
@@ -167,7 +167,7 @@ Public Class OfertaTests
         Assert.Equal(1, filas)
     End Sub
 
-    ''' <summary>Job 7, 4 and 6: edit mode loads the bid; bidders edited, deleted, added; a dropped PDF stored as NULL.</summary>
+    ''' <summary>Edit mode loads the bid; bidders edited, deleted, added; a dropped PDF stored as NULL.</summary>
     <Fact>
     Public Sub EditarOfertaLaActualiza()
         Sembrar()
@@ -197,7 +197,7 @@ Public Class OfertaTests
         Assert.Equal(CByte(0), frm.DtgOfertas.Rows(1).Cells("ClmPdfPago").Value)
     End Sub
 
-    ''' <summary>Jobs 8 and 12: a bid is deleted only after the confirmation; Salir closes.</summary>
+    ''' <summary>A bid is deleted only after the confirmation; Salir closes.</summary>
     <Fact>
     Public Sub BorrarOfertaTrasConfirmar()
         Sembrar()
@@ -215,7 +215,7 @@ Public Class OfertaTests
         Assert.True(frm.IsDisposed)
     End Sub
 
-    ''' <summary>Job 5: a stored PDF is written to a new file in the temp folder; the grid's icon only where one is stored.</summary>
+    ''' <summary>A stored PDF is written to a new file in the temp folder; the grid's icon only where one is stored.</summary>
     <Fact>
     Public Sub PdfGuardadoSeEscribeParaVerlo()
         Sembrar()
@@ -251,7 +251,7 @@ Public Class OfertaTests
         Assert.Equal(P, pago)
     End Sub
 
-    ''' <summary>Job 9: the representative's document is checked only for type 1.</summary>
+    ''' <summary>The representative's document is checked only for type 1.</summary>
     <Fact>
     Public Sub DniDelRepresentante()
         Dim frm As FrmOfertas = Principal()

@@ -3,7 +3,7 @@ Imports Microsoft.Data.Sqlite
 Imports Subastas
 Imports Modo = Subastas.ClsTextboxNumeric.ValidationMode
 
-''' <summary>Jobs 13 to 16: the parts the screens rest on.</summary>
+''' <summary>The parts the screens rest on.</summary>
 Public Class PartesTests
 
     Private Function Caja(modo As Modo, Optional texto As String = "") As ClsTextboxNumeric
@@ -24,7 +24,7 @@ Public Class PartesTests
         Return e.Cancel & " " & caja.BackColor.Name
     End Function
 
-    ''' <summary>Job 13: keys accepted and refused in each mode.</summary>
+    ''' <summary>Keys accepted and refused in each mode.</summary>
     <Fact>
     Public Sub TeclasSegunElModo()
         Assert.Equal("a", Tecla(Caja(Modo.Normal), "a"c))
@@ -42,7 +42,7 @@ Public Class PartesTests
         Assert.Equal(",", Tecla(Caja(Modo.NumerosDeciNeg, "-1"), "."c))
     End Sub
 
-    ''' <summary>Job 13: text set or pasted is filtered.</summary>
+    ''' <summary>Text set or pasted is filtered.</summary>
     <Fact>
     Public Sub TextoFiltrado()
         Assert.Equal("12", Caja(Modo.NumerosEnteros, "1a,2").Text)
@@ -52,7 +52,7 @@ Public Class PartesTests
         Assert.Equal("a-1,2,3", Caja(Modo.Normal, "a-1,2,3").Text)
     End Sub
 
-    ''' <summary>Job 13: Validating refuses a non-number or a bad e-mail; empty passes.</summary>
+    ''' <summary>Validating refuses a non-number or a bad e-mail; empty passes.</summary>
     <Fact>
     Public Sub ValidacionDelTexto()
         Assert.Equal("True LightCoral", Valida(Caja(Modo.NumerosDecimales, ",")))
@@ -64,7 +64,7 @@ Public Class PartesTests
         Assert.Equal("False White", Valida(Caja(Modo.Email)))
     End Sub
 
-    ''' <summary>Job 14: NIF, NIE and CIF of each group.</summary>
+    ''' <summary>NIF, NIE and CIF of each group.</summary>
     <Fact>
     Public Sub DocumentosNifNieCif()
         Using v As New ClsValidaCifNifNie
@@ -81,7 +81,7 @@ Public Class PartesTests
         End Using
     End Sub
 
-    ''' <summary>Job 15: the keyed database opens only with the key; DescifrarBase gives back a plain copy.</summary>
+    ''' <summary>The keyed database opens only with the key; DescifrarBase gives back a plain copy.</summary>
     <Fact>
     Public Sub BaseCifrada()
         NuevaBase()
@@ -108,7 +108,7 @@ Public Class PartesTests
         Assert.Equal("w7FhYmM=", ClsProtegerBase.Cifrarclave("ñabc"))
     End Sub
 
-    ''' <summary>Job 16: buttons and grids directly on a form get the orange style; one in a group box keeps its own.</summary>
+    ''' <summary>Buttons and grids directly on a form get the orange style; one in a group box keeps its own.</summary>
     <Fact>
     Public Sub EstiloDeLosFormularios()
         Using frm As New FrmFormBase
